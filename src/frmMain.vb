@@ -349,7 +349,7 @@ SL:
                             With .TextInput
                                 ' Width allows for the integer digits plus the decimal digits.
                                 .EditType(Word.WdTextFormFieldType.wdNumberText, "0,00", Atribut.Format)
-                                .Width = Atribut.DataLength + Atribut.DecLength()
+                                .Width = Atribut.DataLength + Atribut.DecLength
                             End With
                         End With
 

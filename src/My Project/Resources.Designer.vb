@@ -1,0 +1,22 @@
+' Typed access to the add-in's resources in Resources.resx.
+Namespace My.Resources
+
+    Friend Module Resources
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then
+                    resourceMan = New Global.System.Resources.ResourceManager("OfficeEditor2010.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property document_into() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("document_into"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
