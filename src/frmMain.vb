@@ -325,7 +325,7 @@ SL:
                             .StatusText = Atribut.Text
                             With .TextInput
                                 .EditType(Word.WdTextFormFieldType.wdDateText, Format(Now, Atribut.Format), Atribut.Format)
-                                .Width = iLen
+                                .Width = Atribut.DataLength
                             End With
                         End With
 
