@@ -252,7 +252,6 @@ SL:
     Friend Function AddFormField(ByVal Atribut As clsAtribut) As Boolean
         Try
             Dim FormField As Word.FormField
-            Dim iLen As Long
 
             ' E.g. if GetName returns "Kupac" and bookmarks Kupac1 and Kupac3 exist, the next
             ' number is 4 and the field is named Kupac4.
