@@ -195,12 +195,12 @@ SL:
     ''' Searches the whole document for elements whose name equals naziv and returns the first one
     ''' whose Type is "Group", or Nothing. A match that lacks a Type attribute throws.
     ''' </summary>
-    Private Function findNode(ByRef node As System.Xml.XmlDocument, ByVal naziv As String, Optional ByVal arg As String = "") As XmlNode
+    Private Function findNode(ByRef xmlDok As System.Xml.XmlDocument, ByVal naziv As String, Optional ByVal arg As String = "") As XmlNode
         Dim vraceniNode As XmlNode = Nothing
         Dim xPath As String = "//" & naziv
 
 
-        Dim nodes As System.Xml.XmlNodeList = node.SelectNodes(xPath)
+        Dim nodes As System.Xml.XmlNodeList = xmlDok.SelectNodes(xPath)
         Dim n As XmlNode
         For Each n In nodes
             If n.Attributes("Type").Value = "Group" Then
@@ -375,13 +375,13 @@ SL:
     ''' </summary>
     Friend Function GetNewFormFieldNum(Optional ByVal Name As String = "") As Integer
         Dim MaxNum As Integer = 0
-        Dim iLen As Integer
+        Dim iNum As Integer
         For Each bookmark As Object In Globals.ThisAddIn.Application.ActiveDocument.Bookmarks
             ' This is a substring match, so for Name "Adr" a bookmark "Adresa7" also counts.
             If (InStr(1, bookmark.Name, Name, CompareMethod.Text) > 0) Then
-                iLen = VratiBroj(bookmark.Name)
-                If (iLen > MaxNum) Then
-                    MaxNum = iLen
+                iNum = VratiBroj(bookmark.Name)
+                If (iNum > MaxNum) Then
+                    MaxNum = iNum
                 End If
             End If
         Next
